@@ -1,0 +1,9 @@
+namespace SelvoTro.BiorhythmControls.Core.Biorhythms
+{
+    public class EstheticBiorhythm : SineBiorhythm
+    {
+        public EstheticBiorhythm() : base("Esthetic", 43)
+        {
+        }
+    }
+}

@@ -1,0 +1,9 @@
+namespace SelvoTro.BiorhythmControls.Core.Biorhythms
+{
+    public class PassionBiorhythm : MeanBiorhythm
+    {
+        public PassionBiorhythm() : base("Passion", new PhysicalBiorhythm(), new EmotionalBiorhythm())
+        {
+        }
+    }
+}

@@ -1,0 +1,9 @@
+namespace SelvoTro.BiorhythmControls.Core.Biorhythms
+{
+    public class SelfAwarenessBiorhythm : SineBiorhythm
+    {
+        public SelfAwarenessBiorhythm() : base("Self-Awareness", 48)
+        {
+        }
+    }
+}

@@ -1,0 +1,9 @@
+namespace SelvoTro.BiorhythmControls.Core.Biorhythms
+{
+    public class SuccessBiorhythm : MeanBiorhythm
+    {
+        public SuccessBiorhythm() : base("Success", new IntellectualBiorhythm(), new IntuitiveBiorhythm())
+        {
+        }
+    }
+}

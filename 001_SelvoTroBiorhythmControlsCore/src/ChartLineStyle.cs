@@ -1,0 +1,11 @@
+namespace SelvoTro.BiorhythmControls.Core
+{
+    public enum ChartLineStyle
+    {
+        Solid,
+        Dash,
+        DashDot,
+        DashDotDot,
+        Dot
+    }
+}

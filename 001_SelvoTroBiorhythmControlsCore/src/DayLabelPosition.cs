@@ -1,0 +1,11 @@
+namespace SelvoTro.BiorhythmControls.Core
+{
+    public enum DayLabelPosition
+    {
+        None,
+        Top,
+        Bottom,
+        BelowMiddle,
+        Footer
+    }
+}
