@@ -11,21 +11,18 @@ namespace SelvoTro.BiorhythmControls.Core.PaintDataCalculation.Calculators
         {
             var curves = new List<BiorhythmPaintData>();
 
-            if (RawPaintData.BiorhythmShapes != null)
+            foreach (BiorhythmShape biorhythmShape in RawPaintData.BiorhythmShapes)
             {
-                foreach (BiorhythmShape biorhythmShape in RawPaintData.BiorhythmShapes)
-                {
-                    if (biorhythmShape == null || !biorhythmShape.IsVisible || biorhythmShape.Biorhythm == null)
-                        continue;
+                if (biorhythmShape == null || !biorhythmShape.IsVisible)
+                    continue;
 
-                    curves.Add(new BiorhythmPaintData
-                                   {
-                                       Points = CalculatePoints(biorhythmShape),
-                                       Color = biorhythmShape.Color,
-                                       LineWidth = biorhythmShape.LineWidth,
-                                       LineStyle = biorhythmShape.LineStyle
-                                   });
-                }
+                curves.Add(new BiorhythmPaintData
+                               {
+                                   Points = CalculatePoints(biorhythmShape),
+                                   Color = biorhythmShape.Color,
+                                   LineWidth = biorhythmShape.LineWidth,
+                                   LineStyle = biorhythmShape.LineStyle
+                               });
             }
 
             AllPaintData.BiorhythmCurves = curves;
