@@ -12,6 +12,17 @@ Public Class FormDateTimePicker
         ' Add any initialization after the InitializeComponent() call.
     End Sub
 
+    ''' <summary>
+    ''' Opens a picker just below the control; a day chosen in it is handed to dateSelected when
+    ''' it closes.
+    ''' </summary>
+    Friend Shared Sub ShowBelow(ByVal control As Control, ByVal dateSelected As Action(Of Date))
+        Dim picker As New FormDateTimePicker()
+        picker.Location = control.PointToScreen(New Point(0, control.Height))
+        AddHandler picker.FormClosed, Sub(sender, e) If picker.SelectedDate.HasValue Then dateSelected(picker.SelectedDate.Value)
+        picker.Show(control.FindForm())
+    End Sub
+
     Private Sub FormDateTimePicker_Deactivate(ByVal sender As Object, ByVal e As EventArgs)
         Close()
     End Sub
