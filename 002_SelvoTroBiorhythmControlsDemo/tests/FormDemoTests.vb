@@ -136,6 +136,11 @@ Namespace SelvoTro.BiorhythmControls.Demo.SelvoTro.BiorhythmControls.Demo
                 Assert.Equal(New DateTime(2020, 3, 5), view.XDay)
                 Assert.Equal(view.FirstDay, Find(Of DateTimePicker)(form, "dateTimePickerFirstDay").Value)
                 Assert.NotEqual(New DateTime(2020, 3, 1), view.FirstDay)
+
+                ' Letting go of the chart leaves its days as they are.
+                Dim firstDay As DateTime = view.FirstDay
+                Find(Of DateTimesBox)(form, "dateTimesBox1").BiorhythmView = Nothing
+                Assert.Equal(firstDay, view.FirstDay)
             End Using
         End Sub
 

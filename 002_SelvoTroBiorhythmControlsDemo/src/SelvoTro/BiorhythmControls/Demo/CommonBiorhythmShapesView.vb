@@ -16,6 +16,9 @@ Namespace SelvoTro.BiorhythmControls.Demo.SelvoTro.BiorhythmControls.Demo
             End Get
             Set
                 biorhythmShapes1 = Value
+                For Each editor As Control In panelEditors.Controls.Cast(Of Control)().ToArray()
+                    editor.Dispose()
+                Next
                 panelEditors.Controls.Clear()
                 If biorhythmShapes1 Is Nothing Then Return
 

@@ -11,9 +11,11 @@ Namespace SelvoTro.BiorhythmControls.Demo.SelvoTro.BiorhythmControls.Demo
                 Return biorhythmView1
             End Get
             Set
-                ' Unhook the old chart first so its later changes no longer move these pickers.
+                ' Unhook the old chart first so its later changes no longer move these pickers, and
+                ' let go of it before clearing, so the pickers' MinDate is not written into it.
                 If biorhythmView1 IsNot Nothing Then
                     UnsubscribeFromEvents
+                    biorhythmView1 = Nothing
                     ClearControls
                 End If
                 biorhythmView1 = Value

@@ -250,12 +250,14 @@ Namespace SelvoTro.BiorhythmControls.Demo.SelvoTro.BiorhythmControls.Demo
         #End Region
 
         ''' <summary>
-        ''' Calls arriving on a thread other than the one that created the TextBox are dropped, not
-        ''' marshalled, so only events raised on the UI thread reach the log. Windows Forms does not
-        ''' allow touching the TextBox from another thread.
+        ''' Calls arriving on a thread other than the one that created the TextBox are marshalled to
+        ''' that thread, since Windows Forms does not allow touching the TextBox from another thread.
         ''' </summary>
         Private Sub WriteLog(text As String)
-            If InvokeRequired Then Return
+            If InvokeRequired Then
+                BeginInvoke(New WriteLogDelegate(AddressOf WriteLog), text)
+                Return
+            End If
 
             ' AppendText moves the caret to the end and scrolls there, so the newest line stays in
             ' view even though the box is read-only; vbCrLf gives the multiline TextBox its line

@@ -11,7 +11,7 @@ Public Class FormAllBiorhythms
         End Get
         Set(ByVal value As BiorhythmShapeList)
             ' Detach from the old list first, so its later additions no longer create editors
-            ' here, and remove its editors.
+            ' here, and remove and dispose of its editors.
             If biorhythmShapes2 IsNot Nothing Then
                 UnsubscribeFromEvents()
                 ClearControls()
@@ -83,6 +83,9 @@ Public Class FormAllBiorhythms
     End Sub
 
     Private Sub ClearControls()
+        For Each editor As Control In panel1.Controls.Cast(Of Control)().ToArray()
+            editor.Dispose()
+        Next
         panel1.Controls.Clear()
     End Sub
 End Class
