@@ -806,7 +806,7 @@ namespace SelvoTro.BiorhythmControls.WinForms.Presenters
             get { return biorhythmShapes; }
             set
             {
-                if (value.Equals(biorhythmShapes))
+                if (Equals(value, biorhythmShapes))
                     return;
 
                 if (biorhythmShapes != null)
@@ -890,6 +890,9 @@ namespace SelvoTro.BiorhythmControls.WinForms.Presenters
             {
                 foreach (BiorhythmShape biorhythmShape in e.OldItems)
                 {
+                    if (biorhythmShape == null)
+                        continue;
+
                     UnsubscribeFromBiorhythmShapeEvents(biorhythmShape);
                 }
             }
@@ -1102,7 +1105,7 @@ namespace SelvoTro.BiorhythmControls.WinForms.Presenters
                                                 XDayBorderColor = xDayBorderColor,
                                                 XDayBorderWidth = xDayBorderWidth,
 
-                                                BiorhythmShapes = new List<BiorhythmShape>(biorhythmShapes)
+                                                BiorhythmShapes = new List<BiorhythmShape>(biorhythmShapes ?? new BiorhythmShapeList())
                                             };
             return rawPaintData;
         }

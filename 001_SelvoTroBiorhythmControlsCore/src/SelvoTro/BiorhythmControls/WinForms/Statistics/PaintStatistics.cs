@@ -9,6 +9,9 @@ namespace SelvoTro.BiorhythmControls.WinForms.Statistics
         public void RecordPaintTime(long paintTime)
         {
             paintTimes.Add(paintTime);
+
+            if (paintTimes.Count > 100)
+                paintTimes.RemoveAt(0);
         }
 
         public long GetAveragePaintTime()
