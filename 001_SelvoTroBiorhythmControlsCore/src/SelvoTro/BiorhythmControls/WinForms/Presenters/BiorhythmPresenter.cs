@@ -229,7 +229,7 @@ namespace SelvoTro.BiorhythmControls.WinForms.Presenters
 
         #region PropertyLabels / ChartInterval
 
-        private DateTime firstDay = DateTime.Today.AddDays(-9);
+        private DateTime firstDay = DateTime.Today.AddDays(-DefaultXDayIndex);
 
         public DateTime FirstDay
         {
