@@ -1146,12 +1146,12 @@ namespace SelvoTro.BiorhythmControls.WinForms.Presenters
             if (!moveChart)
                 return;
 
-            int deltaDaysIndex = (int)Math.Floor((e.X - borderWidth) / moveStepLength);
-            int deltaDays = deltaDaysIndex - currentDayIndex;
+            int dayIndex = (int)Math.Floor((e.X - borderWidth) / moveStepLength);
+            int deltaDays = dayIndex - currentDayIndex;
             if (deltaDays == 0)
                 return;
 
-            currentDayIndex = deltaDaysIndex;
+            currentDayIndex = dayIndex;
 
             if (ctrlPressed || e.Button == MouseButtons.Right)
                 XDayIndex += deltaDays;
