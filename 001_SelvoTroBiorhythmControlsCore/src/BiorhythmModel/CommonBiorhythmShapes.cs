@@ -35,7 +35,7 @@ namespace SelvoTro.BiorhythmControls.Core.BiorhythmModel
         {
             PhysicalBiorhythm physicalBiorhythm = new PhysicalBiorhythm();
 
-            BiorhythmShape biorhythmShape = new BiorhythmShape
+            return new BiorhythmShape
             {
                 Name = physicalBiorhythm.Name,
                 Biorhythm = physicalBiorhythm,
@@ -45,15 +45,13 @@ namespace SelvoTro.BiorhythmControls.Core.BiorhythmModel
                 LineStyle = ChartLineStyle.Solid,
                 Birthday = DefaultBirthday
             };
-
-            return biorhythmShape;
         }
 
         public static BiorhythmShape CreateEmotionalBiorhythmShape()
         {
             EmotionalBiorhythm emotionalBiorhythm = new EmotionalBiorhythm();
 
-            BiorhythmShape biorhythmShape = new BiorhythmShape
+            return new BiorhythmShape
             {
                 Name = emotionalBiorhythm.Name,
                 Biorhythm = emotionalBiorhythm,
@@ -63,15 +61,13 @@ namespace SelvoTro.BiorhythmControls.Core.BiorhythmModel
                 LineStyle = ChartLineStyle.Solid,
                 Birthday = DefaultBirthday
             };
-
-            return biorhythmShape;
         }
 
         public static BiorhythmShape CreateIntellectualBiorhythmShape()
         {
             IntellectualBiorhythm intellectualBiorhythm = new IntellectualBiorhythm();
 
-            BiorhythmShape biorhythmShape = new BiorhythmShape
+            return new BiorhythmShape
             {
                 Name = intellectualBiorhythm.Name,
                 Biorhythm = intellectualBiorhythm,
@@ -81,15 +77,13 @@ namespace SelvoTro.BiorhythmControls.Core.BiorhythmModel
                 LineStyle = ChartLineStyle.Solid,
                 Birthday = DefaultBirthday
             };
-
-            return biorhythmShape;
         }
 
         public static BiorhythmShape CreateIntuitiveBiorhythmShape()
         {
             IntuitiveBiorhythm intuitiveBiorhythm = new IntuitiveBiorhythm();
 
-            BiorhythmShape biorhythmShape = new BiorhythmShape
+            return new BiorhythmShape
             {
                 Name = intuitiveBiorhythm.Name,
                 Biorhythm = intuitiveBiorhythm,
@@ -99,8 +93,6 @@ namespace SelvoTro.BiorhythmControls.Core.BiorhythmModel
                 LineStyle = ChartLineStyle.Solid,
                 Birthday = DefaultBirthday
             };
-
-            return biorhythmShape;
         }
 
         public static IEnumerable<BiorhythmShape> CreatePrimaryBiorhythmShapes()
@@ -115,7 +107,7 @@ namespace SelvoTro.BiorhythmControls.Core.BiorhythmModel
         {
             PassionBiorhythm passionBiorhythm = new PassionBiorhythm();
 
-            BiorhythmShape biorhythmShape = new BiorhythmShape
+            return new BiorhythmShape
             {
                 Name = passionBiorhythm.Name,
                 Biorhythm = passionBiorhythm,
@@ -125,15 +117,13 @@ namespace SelvoTro.BiorhythmControls.Core.BiorhythmModel
                 LineStyle = ChartLineStyle.Dash,
                 Birthday = DefaultBirthday
             };
-
-            return biorhythmShape;
         }
 
         public static BiorhythmShape CreateMasteryBiorhythmShape()
         {
             MasteryBiorhythm masteryBiorhythm = new MasteryBiorhythm();
 
-            BiorhythmShape biorhythmShape = new BiorhythmShape
+            return new BiorhythmShape
             {
                 Name = masteryBiorhythm.Name,
                 Biorhythm = masteryBiorhythm,
@@ -143,15 +133,13 @@ namespace SelvoTro.BiorhythmControls.Core.BiorhythmModel
                 LineStyle = ChartLineStyle.DashDot,
                 Birthday = DefaultBirthday
             };
-
-            return biorhythmShape;
         }
 
         public static BiorhythmShape CreateWisdomBiorhythmShape()
         {
             WisdomBiorhythm wisdomBiorhythm = new WisdomBiorhythm();
 
-            BiorhythmShape biorhythmShape = new BiorhythmShape
+            return new BiorhythmShape
             {
                 Name = wisdomBiorhythm.Name,
                 Biorhythm = wisdomBiorhythm,
@@ -161,8 +149,6 @@ namespace SelvoTro.BiorhythmControls.Core.BiorhythmModel
                 LineStyle = ChartLineStyle.DashDotDot,
                 Birthday = DefaultBirthday
             };
-
-            return biorhythmShape;
         }
 
         public static IEnumerable<BiorhythmShape> CreateSecondaryBiorhythmShapes()
@@ -176,7 +162,7 @@ namespace SelvoTro.BiorhythmControls.Core.BiorhythmModel
         {
             PerceptionBiorhythm perceptionBiorhythm = new PerceptionBiorhythm();
 
-            BiorhythmShape biorhythmShape = new BiorhythmShape
+            return new BiorhythmShape
             {
                 Name = perceptionBiorhythm.Name,
                 Biorhythm = perceptionBiorhythm,
@@ -186,15 +172,13 @@ namespace SelvoTro.BiorhythmControls.Core.BiorhythmModel
                 LineStyle = ChartLineStyle.Dash,
                 Birthday = DefaultBirthday
             };
-
-            return biorhythmShape;
         }
 
         public static BiorhythmShape CreatePsychicBiorhythmShape()
         {
             PsychicBiorhythm psychicBiorhythm = new PsychicBiorhythm();
 
-            BiorhythmShape biorhythmShape = new BiorhythmShape
+            return new BiorhythmShape
             {
                 Name = psychicBiorhythm.Name,
                 Biorhythm = psychicBiorhythm,
@@ -204,15 +188,13 @@ namespace SelvoTro.BiorhythmControls.Core.BiorhythmModel
                 LineStyle = ChartLineStyle.DashDot,
                 Birthday = DefaultBirthday
             };
-
-            return biorhythmShape;
         }
 
         public static BiorhythmShape CreateSuccessBiorhythmShape()
         {
             SuccessBiorhythm successBiorhythm = new SuccessBiorhythm();
 
-            BiorhythmShape biorhythmShape = new BiorhythmShape
+            return new BiorhythmShape
             {
                 Name = successBiorhythm.Name,
                 Biorhythm = successBiorhythm,
@@ -222,8 +204,6 @@ namespace SelvoTro.BiorhythmControls.Core.BiorhythmModel
                 LineStyle = ChartLineStyle.DashDotDot,
                 Birthday = DefaultBirthday
             };
-
-            return biorhythmShape;
         }
 
         public static IEnumerable<BiorhythmShape> CreateExtraBiorhythmShapes()
@@ -237,7 +217,7 @@ namespace SelvoTro.BiorhythmControls.Core.BiorhythmModel
         {
             EstheticBiorhythm estheticBiorhythm = new EstheticBiorhythm();
 
-            BiorhythmShape biorhythmShape = new BiorhythmShape
+            return new BiorhythmShape
             {
                 Name = estheticBiorhythm.Name,
                 Biorhythm = estheticBiorhythm,
@@ -247,15 +227,13 @@ namespace SelvoTro.BiorhythmControls.Core.BiorhythmModel
                 LineStyle = ChartLineStyle.Solid,
                 Birthday = DefaultBirthday
             };
-
-            return biorhythmShape;
         }
 
         public static BiorhythmShape CreateSelfAwarenessBiorhythmShape()
         {
             SelfAwarenessBiorhythm selfAwarenessBiorhythm = new SelfAwarenessBiorhythm();
 
-            BiorhythmShape biorhythmShape = new BiorhythmShape
+            return new BiorhythmShape
             {
                 Name = selfAwarenessBiorhythm.Name,
                 Biorhythm = selfAwarenessBiorhythm,
@@ -265,15 +243,13 @@ namespace SelvoTro.BiorhythmControls.Core.BiorhythmModel
                 LineStyle = ChartLineStyle.Solid,
                 Birthday = DefaultBirthday
             };
-
-            return biorhythmShape;
         }
 
         public static BiorhythmShape CreateSpiritualBiorhythmShape()
         {
             SpiritualBiorhythm spiritualBiorhythm = new SpiritualBiorhythm();
 
-            BiorhythmShape biorhythmShape = new BiorhythmShape
+            return new BiorhythmShape
             {
                 Name = spiritualBiorhythm.Name,
                 Biorhythm = spiritualBiorhythm,
@@ -283,8 +259,6 @@ namespace SelvoTro.BiorhythmControls.Core.BiorhythmModel
                 LineStyle = ChartLineStyle.Solid,
                 Birthday = DefaultBirthday
             };
-
-            return biorhythmShape;
         }
 
         public static IEnumerable<BiorhythmShape> CreateIChingBiorhythmShapes()

@@ -30,14 +30,12 @@ namespace SelvoTro.BiorhythmControls.Core.Painting.Painters
 
         private static StringFormat CreateStringFormat()
         {
-            var sf = new StringFormat
-                         {
-                             Alignment = StringAlignment.Center,
-                             FormatFlags = StringFormatFlags.NoWrap,
-                             Trimming = StringTrimming.None
-                         };
-
-            return sf;
+            return new StringFormat
+                       {
+                           Alignment = StringAlignment.Center,
+                           FormatFlags = StringFormatFlags.NoWrap,
+                           Trimming = StringTrimming.None
+                       };
         }
 
         private void DrawDayLabel(DayLabelPaintData paintData, Brush normalBrush, Brush emphasizeBrush, StringFormat daysStringFormat)

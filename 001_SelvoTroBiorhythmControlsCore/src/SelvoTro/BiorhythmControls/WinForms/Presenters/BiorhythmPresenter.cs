@@ -926,8 +926,7 @@ namespace SelvoTro.BiorhythmControls.WinForms.Presenters
 
             BiorhythmShape biorhythmShape = (BiorhythmShape)sender;
 
-            ChartBiorhythmChangedEventArgs chartBiorhythmChangedEventArgs = new ChartBiorhythmChangedEventArgs(biorhythmShape.Name, biorhythmShape.Biorhythm);
-            OnChartBiorhythmChanged(chartBiorhythmChangedEventArgs);
+            OnChartBiorhythmChanged(new ChartBiorhythmChangedEventArgs(biorhythmShape.Name, biorhythmShape.Biorhythm));
         }
 
         private void HandleBirthdayChanged(object sender, EventArgs e)
@@ -936,8 +935,7 @@ namespace SelvoTro.BiorhythmControls.WinForms.Presenters
 
             BiorhythmShape biorhythmShape = (BiorhythmShape)sender;
 
-            ChartBirthdayChangedEventArgs chartBirthdayChangedEventArgs = new ChartBirthdayChangedEventArgs(biorhythmShape.Name, biorhythmShape.Birthday);
-            OnChartBirthdayChanged(chartBirthdayChangedEventArgs);
+            OnChartBirthdayChanged(new ChartBirthdayChangedEventArgs(biorhythmShape.Name, biorhythmShape.Birthday));
         }
 
         private void HandleChartColorChanged(object sender, EventArgs e)
@@ -946,8 +944,7 @@ namespace SelvoTro.BiorhythmControls.WinForms.Presenters
 
             BiorhythmShape biorhythmShape = (BiorhythmShape)sender;
 
-            ChartColorChangedEventArgs chartColorChangedEventArgs = new ChartColorChangedEventArgs(biorhythmShape.Name, biorhythmShape.Color);
-            OnChartColorChanged(chartColorChangedEventArgs);
+            OnChartColorChanged(new ChartColorChangedEventArgs(biorhythmShape.Name, biorhythmShape.Color));
         }
 
         private void HandleChartVisibilityChanged(object sender, EventArgs e)
@@ -956,8 +953,7 @@ namespace SelvoTro.BiorhythmControls.WinForms.Presenters
 
             BiorhythmShape biorhythmShape = (BiorhythmShape)sender;
 
-            ChartVisibilityChangedEventArgs chartVisibilityChangedEventArgs = new ChartVisibilityChangedEventArgs(biorhythmShape.Name, biorhythmShape.IsVisible);
-            OnChartVisibilityChanged(chartVisibilityChangedEventArgs);
+            OnChartVisibilityChanged(new ChartVisibilityChangedEventArgs(biorhythmShape.Name, biorhythmShape.IsVisible));
         }
 
         private void HandleChartLineWidthChanged(object sender, EventArgs e)
@@ -966,8 +962,7 @@ namespace SelvoTro.BiorhythmControls.WinForms.Presenters
 
             BiorhythmShape biorhythmShape = (BiorhythmShape)sender;
 
-            ChartLineWidthChangedEventArgs chartLineWidthChangedEventArgs = new ChartLineWidthChangedEventArgs(biorhythmShape.Name, biorhythmShape.LineWidth);
-            OnChartLineWidthChanged(chartLineWidthChangedEventArgs);
+            OnChartLineWidthChanged(new ChartLineWidthChangedEventArgs(biorhythmShape.Name, biorhythmShape.LineWidth));
         }
 
         private void HandleChartLineStyleChanged(object sender, EventArgs e)
@@ -976,8 +971,7 @@ namespace SelvoTro.BiorhythmControls.WinForms.Presenters
 
             BiorhythmShape biorhythmShape = (BiorhythmShape)sender;
 
-            ChartLineStyleChangedEventArgs chartLineStyleChangedEventArgs = new ChartLineStyleChangedEventArgs(biorhythmShape.Name, biorhythmShape.LineStyle);
-            OnChartLineStyleChanged(chartLineStyleChangedEventArgs);
+            OnChartLineStyleChanged(new ChartLineStyleChangedEventArgs(biorhythmShape.Name, biorhythmShape.LineStyle));
         }
 
         public event EventHandler<ChartBiorhythmChangedEventArgs> ChartBiorhythmChanged;
@@ -1067,47 +1061,45 @@ namespace SelvoTro.BiorhythmControls.WinForms.Presenters
             if (view.UseAntiAlias)
                 g.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias;
 
-            RawPaintData rawPaintData = CreateRawPaintData();
-            painter.Paint(rawPaintData, g, targetRectangle);
+            painter.Paint(CreateRawPaintData(), g, targetRectangle);
         }
 
         private RawPaintData CreateRawPaintData()
         {
-            RawPaintData rawPaintData = new RawPaintData
-                                            {
-                                                ForeColor = view.ForeColor,
-                                                TodayBackColor = todayBackColor,
+            return new RawPaintData
+                       {
+                           ForeColor = view.ForeColor,
+                           TodayBackColor = todayBackColor,
 
-                                                IsGridVisible = isGridVisible,
-                                                GridColor = gridColor,
+                           IsGridVisible = isGridVisible,
+                           GridColor = gridColor,
 
-                                                TotalDays = totalDays,
+                           TotalDays = totalDays,
 
-                                                AreDayNumbersVisible = areDayNumbersVisible,
-                                                DayNumbersPosition = dayNumbersPosition,
+                           AreDayNumbersVisible = areDayNumbersVisible,
+                           DayNumbersPosition = dayNumbersPosition,
 
-                                                AreWeekDaysVisible = areWeekDaysVisible,
-                                                WeekDaysPosition = weekDaysPosition,
+                           AreWeekDaysVisible = areWeekDaysVisible,
+                           WeekDaysPosition = weekDaysPosition,
 
-                                                Font = view.Font,
-                                                SundaysFont = sundaysFont,
-                                                AreSundaysEmphasized = areSundaysEmphasized,
-                                                SundaysColor = sundaysColor,
+                           Font = view.Font,
+                           SundaysFont = sundaysFont,
+                           AreSundaysEmphasized = areSundaysEmphasized,
+                           SundaysColor = sundaysColor,
 
-                                                FirstDay = firstDay,
+                           FirstDay = firstDay,
 
-                                                BorderColor = borderColor,
-                                                IsBorderVisible = isBorderVisible,
-                                                BorderWidth = borderWidth,
+                           BorderColor = borderColor,
+                           IsBorderVisible = isBorderVisible,
+                           BorderWidth = borderWidth,
 
-                                                XDayIndex = xDayIndex,
-                                                IsXDayVisible = isXDayVisible,
-                                                XDayBorderColor = xDayBorderColor,
-                                                XDayBorderWidth = xDayBorderWidth,
+                           XDayIndex = xDayIndex,
+                           IsXDayVisible = isXDayVisible,
+                           XDayBorderColor = xDayBorderColor,
+                           XDayBorderWidth = xDayBorderWidth,
 
-                                                BiorhythmShapes = new List<BiorhythmShape>(biorhythmShapes ?? new BiorhythmShapeList())
-                                            };
-            return rawPaintData;
+                           BiorhythmShapes = new List<BiorhythmShape>(biorhythmShapes ?? new BiorhythmShapeList())
+                       };
         }
 
         private void DrawPaintStatistics(Graphics g)
