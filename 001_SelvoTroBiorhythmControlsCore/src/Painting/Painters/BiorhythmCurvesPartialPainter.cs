@@ -7,8 +7,8 @@ namespace SelvoTro.BiorhythmControls.Core.Painting.Painters
     {
         protected override void PaintInternal()
         {
-            bool surplusContainsData = DataToPaint.BiorhythmCurves != null;
-            if (!surplusContainsData)
+            bool containsData = DataToPaint.BiorhythmCurves != null;
+            if (!containsData)
                 return;
 
             foreach (var biorhythmData in DataToPaint.BiorhythmCurves)
