@@ -7,7 +7,7 @@ namespace SelvoTro.BiorhythmControls.Core.Painting.Painters
     {
         protected override void PaintInternal()
         {
-            bool dataToPaintContainsData = DataToPaint.GridLines != null && DataToPaint.GridLines != null && ContainsItems(DataToPaint.GridLines.Lines);
+            bool dataToPaintContainsData = DataToPaint.GridLines != null && ContainsItems(DataToPaint.GridLines.Lines);
             if (!dataToPaintContainsData)
                 return;
 
