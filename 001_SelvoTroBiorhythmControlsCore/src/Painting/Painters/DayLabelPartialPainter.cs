@@ -14,11 +14,11 @@ namespace SelvoTro.BiorhythmControls.Core.Painting.Painters
 
             using (StringFormat sf = CreateStringFormat())
             {
-                using (var b1 = new SolidBrush(DataToPaint.DayLabels.Color))
-                using (var b2 = new SolidBrush(DataToPaint.DayLabels.EmphasizedColor))
+                using (var normalBrush = new SolidBrush(DataToPaint.DayLabels.Color))
+                using (var emphasizedBrush = new SolidBrush(DataToPaint.DayLabels.EmphasizedColor))
                 {
                     foreach (DayLabelPaintData paintData in DataToPaint.DayLabels.DayLabels)
-                        DrawDayLabel(paintData, b1, b2, sf);
+                        DrawDayLabel(paintData, normalBrush, emphasizedBrush, sf);
                 }
             }
         }
@@ -38,10 +38,10 @@ namespace SelvoTro.BiorhythmControls.Core.Painting.Painters
                        };
         }
 
-        private void DrawDayLabel(DayLabelPaintData paintData, Brush normalBrush, Brush emphasizeBrush, StringFormat daysStringFormat)
+        private void DrawDayLabel(DayLabelPaintData paintData, Brush normalBrush, Brush emphasizedBrush, StringFormat daysStringFormat)
         {
             if (paintData.IsEmphasized)
-                Graphics.DrawString(paintData.Text, DataToPaint.DayLabels.EmphasizedFont, emphasizeBrush, paintData.Rectangle, daysStringFormat);
+                Graphics.DrawString(paintData.Text, DataToPaint.DayLabels.EmphasizedFont, emphasizedBrush, paintData.Rectangle, daysStringFormat);
             else
                 Graphics.DrawString(paintData.Text, DataToPaint.DayLabels.Font, normalBrush, paintData.Rectangle, daysStringFormat);
         }
