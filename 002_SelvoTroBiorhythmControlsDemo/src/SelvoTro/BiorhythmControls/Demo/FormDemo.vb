@@ -102,8 +102,7 @@ Namespace SelvoTro.BiorhythmControls.Demo.SelvoTro.BiorhythmControls.Demo
         End Sub
 
         Private Function GetBiorhythmControlsVersion() As Version
-            Dim controlsAssemblyName As AssemblyName = Assembly.GetAssembly(GetType(BiorhythmView)).GetName()
-            Return controlsAssemblyName.Version
+            Return Assembly.GetAssembly(GetType(BiorhythmView)).GetName().Version
         End Function
 
         Private Sub buttonInfo_Click(sender As Object, e As EventArgs)
@@ -140,13 +139,11 @@ Namespace SelvoTro.BiorhythmControls.Demo.SelvoTro.BiorhythmControls.Demo
         End Sub
 
         Private Sub doc_PrintPage(sender As Object, ev As PrintPageEventArgs)
-            Dim pageGraphics As Graphics = ev.Graphics
-
             Dim area As RectangleF = CType(Rectangle.Round(ev.PageSettings.PrintableArea), RectangleF)
             ' The height becomes a third of the width. An 800-unit-wide area prints 267 high.
             area.Height = CSng(Math.Round(area.Width / 3))
 
-            biorhythmView1.Presenter.PaintTo(pageGraphics, area)
+            biorhythmView1.Presenter.PaintTo(ev.Graphics, area)
         End Sub
 
         Private Sub buttonAllBiorhythmShapes_Click(sender As Object, e As EventArgs)
@@ -167,8 +164,7 @@ Namespace SelvoTro.BiorhythmControls.Demo.SelvoTro.BiorhythmControls.Demo
         Private Sub buttonInfoAllBiorhythmShapes_Click(sender As Object, e As EventArgs)
             Dim infoForm As FormInfoAllBiorhythmShapes = New FormInfoAllBiorhythmShapes()
 
-            Dim buttonInfoAllBiorhythmShapesParent As Control = buttonInfoAllBiorhythmShapes.Parent
-            Dim formInfoLocation As Point = buttonInfoAllBiorhythmShapesParent.PointToScreen(buttonInfoAllBiorhythmShapes.Location)
+            Dim formInfoLocation As Point = buttonInfoAllBiorhythmShapes.Parent.PointToScreen(buttonInfoAllBiorhythmShapes.Location)
 
             ' Right-aligns the pop-up with the button and puts it just below the button.
             formInfoLocation.X += buttonInfoAllBiorhythmShapes.Width - infoForm.Width
