@@ -139,7 +139,7 @@ Namespace SelvoTro.BiorhythmControls.Demo.SelvoTro.BiorhythmControls.Demo
         End Sub
 
         Private Sub doc_PrintPage(sender As Object, ev As PrintPageEventArgs)
-            Dim area As RectangleF = CType(Rectangle.Round(ev.PageSettings.PrintableArea), RectangleF)
+            Dim area As RectangleF = Rectangle.Round(ev.PageSettings.PrintableArea)
             ' The height becomes a third of the width. An 800-unit-wide area prints 267 high.
             area.Height = CSng(Math.Round(area.Width / 3))
 
