@@ -3,23 +3,23 @@ Imports SelvoTro.BiorhythmControls.Core.BiorhythmModel
 
 Namespace SelvoTro.BiorhythmControls.Demo.SelvoTro.BiorhythmControls.Demo
 Public Class FormAllBiorhythms
-    Private biorhythmShapes2 As BiorhythmShapeList
+    Private biorhythmShapes1 As BiorhythmShapeList
 
     Public Property BiorhythmShapes() As BiorhythmShapeList
         Get
-            Return biorhythmShapes2
+            Return biorhythmShapes1
         End Get
         Set(ByVal value As BiorhythmShapeList)
             ' Detach from the old list first, so its later additions no longer create editors
             ' here, and remove and dispose of its editors.
-            If biorhythmShapes2 IsNot Nothing Then
+            If biorhythmShapes1 IsNot Nothing Then
                 UnsubscribeFromEvents()
                 ClearControls()
             End If
 
-            biorhythmShapes2 = value
+            biorhythmShapes1 = value
 
-            If biorhythmShapes2 IsNot Nothing Then
+            If biorhythmShapes1 IsNot Nothing Then
                 SubscribeToEvents()
                 PopulateControls()
             Else
@@ -36,11 +36,11 @@ Public Class FormAllBiorhythms
     End Sub
 
     Private Sub SubscribeToEvents()
-        AddHandler biorhythmShapes2.ItemAdded, AddressOf HandleItemAdded
+        AddHandler biorhythmShapes1.ItemAdded, AddressOf HandleItemAdded
     End Sub
 
     Private Sub UnsubscribeFromEvents()
-        RemoveHandler biorhythmShapes2.ItemAdded, AddressOf HandleItemAdded
+        RemoveHandler biorhythmShapes1.ItemAdded, AddressOf HandleItemAdded
     End Sub
 
     Private Sub PopulateControls()
